@@ -571,7 +571,7 @@ PostUpdateEvents_DBDown:
                             Else
 
                                 ' Remove excess backups based on the setting (which defaults to 15)
-                                Dim oFiles = GetFileInfoList(PP.BackupPath, "*.bak.zip", FileOrderOptions.Creation)
+                                Dim oFiles = GetFileInfoList(PP.BackupPath, "*.bak.zip", FileOrderOptions.Creation, True)
                                 Dim iFileCount As Int32 = 0
                                 For Each oFile As FileInfo In oFiles
                                     If iFileCount >= Settings.BackupRetention Then
@@ -970,7 +970,7 @@ PostEventUpdates:
 
     Private Sub tmrRetryConnect_Tick(sender As Object, e As EventArgs) Handles tmrRetryConnect.Tick
         tmrRetryConnect.Enabled = False
-        If BririFen.OpenConnection = "" Then
+        If BririFen.OpenConnection = "OK" Then
             tmrUpdateInfo.Enabled = True
             tmrEvents.Enabled = True
             RefreshInfo(False)

@@ -31,6 +31,7 @@ Public Class fMain2
 
         SetTimerIntervals()
         SetStandaloneVariables()
+        tmrEvents.Enabled = True
 
         SupportedQS.Add("AutoQuote")
         SupportedQS.Add("FlexiQuote")

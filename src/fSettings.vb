@@ -10,7 +10,7 @@ Public Class fSettings
 	End Sub
 
 	Sub RefreshInfo()
-		With PlanningPlus.AppVar
+		With BririFen.AppVar
 
 			dtNextCheck.Value = Settings.UpdateCheckTime
 			chkCheckOnStartup.Checked = Settings.UpdateCheckStartup

@@ -243,6 +243,17 @@ ErrorHandler:
         Return False
     End Function
 
+    Public Function CompressFile(ByVal sSourceFile As String, ByVal sZipFile As String) As Boolean
+        Try
+            Using zip As Package = Package.Open(sZipFile, FileMode.Create)
+                If Not AddToArchive(zip, sSourceFile) Then Return False
+            End Using
+            Return File.Exists(sZipFile)
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
     Public Function Encrypt(ByVal strText As String, ByVal strEncrKey As String) As String
         If strText = "" Then Return ""
         Dim byKey() As Byte ' 8 octets

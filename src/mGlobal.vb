@@ -15,6 +15,8 @@ Module mGlobal
 
   Public ImagePlus As New cImagePlus
 
+  Public PPInstances As New Collection
+
   Public Sub Main()
     Dim s As String
     Dim v() As String
@@ -125,6 +127,15 @@ Module mGlobal
 
     For Each p As cBririFen In PPInstances
       AddHandler p.OpenConnection_Completed, AddressOf mCallbacks.BririFen_OpenConnection_Completed
+      AddHandler p.AppVar.DB.Message, AddressOf mCallbacks.Database_Message
+    Next
+  End Sub
+
+  ' One instance for each PP folder that config.ini's [Global] PPPaths names (";" between folders)
+  Public Sub DetectPPInstances()
+    PPInstances = New Collection
+    For Each sPath As String In Settings.PPPaths.Split(";")
+      If sPath.Trim <> "" Then PPInstances.Add(New cBririFen(sPath.Trim))
     Next
   End Sub
 
@@ -132,7 +143,7 @@ Module mGlobal
 
     ' client
     Client.Code = IniFile.GetValue("Client", "Code", "")
-    Client.Password = Decrypt(IniFile.GetValue("Client", "Token", ""), "YOUR_ENCRYPTION_KEY")
+    Client.Password = Decrypt(IniFile.GetValue("Client", "Token", ""), "ENCRYPTION_KEY_PLACEHOLDER")
 
     Settings.QuotingSoftware = IniFile.GetValue("Server Tool", "QuotingSoftware", "")
     Settings.QuotingSoftwareSyncPath = IniFile.GetValue("Server Tool", "QuotingSoftwareSyncPath", "")
