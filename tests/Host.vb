@@ -15,21 +15,43 @@ Public Module Host
         For Each f In Directory.GetFiles(Path.Combine(StubsDir, "PP"))
             File.Copy(f, Path.Combine(sDir, Path.GetFileName(f)))
         Next
+        ' Its own database, which the SQL Server stand-in makes from the seed
+        Dim sIni As String = Path.Combine(sDir, "PP.ini")
+        File.WriteAllText(sIni, File.ReadAllText(sIni).Replace("Database=PP", "Database=" & Path.GetFileName(sDir)))
         Return sDir & "/"
     End Function
+
+    ' Starts the program with these PP folders in config.ini
+    Public Sub StartWithPP(ByVal sPPPaths As String, ByVal oSteps As Action)
+        WriteConfig("[Global]", "PPPaths=" & sPPPaths, "[Server Tool]", "BackupRetention=7")
+        StartProgram(oSteps)
+    End Sub
 
     Public Sub WriteConfig(ByVal ParamArray sLines() As String)
         File.WriteAllLines(Config, sLines)
     End Sub
 
+    Public ReadOnly WebState As String = Path.Combine(Environment.GetEnvironmentVariable("STUBS_RUN"), "web-state")
+
+    ' The latest versions the web stand-in answers (a test's own, in its state folder)
+    Public Sub SetLatestVersions(ByVal sServerTool As String, Optional ByVal sPP As String = "4.12", Optional ByVal sDB As String = "2.12")
+        Directory.CreateDirectory(WebState)
+        File.WriteAllText(Path.Combine(WebState, "versions.json"), String.Format("{{""servertool"":""{0}"",""pp"":""{1}"",""db"":""{2}""}}", sServerTool, sPP, sDB))
+    End Sub
+
     ' Runs mGlobal.Main on the UI thread; oSteps runs once the program's form has loaded, then the program's loop ends
     Public Sub StartProgram(ByVal oSteps As Action)
         Dim oError As Exception = Nothing
+        ' This process's version is the test runner's: no newer Server Tool is offered, so it doesn't quit
+        SetLatestVersions("1.00")
         Ui.Run(Sub()
                    MyActiveForm = Nothing
+                   Err.Clear()
                    Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
                    Dim onTick As EventHandler = Sub(sender, e)
+                                          ' Waits until the form's Shown event has run (it clears JustLoaded) and no dialog is open
                                           If MyActiveForm Is Nothing OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal) Then Return
+                                          If MyActiveForm.GetType.GetField("JustLoaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(MyActiveForm) Then Return
                                           t.Stop()
                                           Try
                                               oSteps()

@@ -75,6 +75,10 @@ Public Module Ui
     Private Function AllText(ByVal c As Control) As List(Of String)
         Dim l As New List(Of String)
         If c.Text <> "" Then l.Add(c.Text)
+        ' A message box draws its text itself and keeps it in a field of its own
+        For Each fi As FieldInfo In c.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
+            If fi.FieldType Is GetType(String) AndAlso fi.GetValue(c) <> "" Then l.Add(fi.GetValue(c))
+        Next
         For Each child As Control In c.Controls
             l.AddRange(AllText(child))
         Next
