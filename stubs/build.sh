@@ -8,6 +8,7 @@ B="dotnet build -nologo -v q"
 $B SqlServer
 $B WebServer
 $B Explorer
+chmod +x Explorer/bin/Debug/net48/explorer.exe  # Mono finds a program on PATH only when it may be executed
 $B PPSetup -o out/setup
 LATEST=$(grep -o '"pp": *"[0-9.]*"' WebServer/data/versions.json | grep -o '[0-9][0-9.]*')
 $B PPProgram -p:Version=${LATEST%%.*}.$((10#${LATEST#*.})).0 -o out/latest

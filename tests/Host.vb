@@ -39,6 +39,42 @@ Public Module Host
         File.WriteAllText(Path.Combine(WebState, "versions.json"), String.Format("{{""servertool"":""{0}"",""pp"":""{1}"",""db"":""{2}""}}", sServerTool, sPP, sDB))
     End Sub
 
+    ' Waits (a short while) for the Explorer stand-in to be given this folder
+    Public Function ExplorerOpened(ByVal sFolder As String) As Boolean
+        Dim sLog As String = Environment.GetEnvironmentVariable("EXPLORER_LOG")
+        For i As Integer = 1 To 50
+            If File.Exists(sLog) AndAlso File.ReadAllLines(sLog).Contains(sFolder) Then Return True
+            Pump(200)
+        Next
+        Return False
+    End Function
+
+    ' Runs the steps with the web servers' stand-in stopped, then starts it again as start.sh does
+    Public Sub WithWebServerDown(ByVal oSteps As Action)
+        Dim sRun As String = Environment.GetEnvironmentVariable("STUBS_RUN")
+        Dim oOld As Process = Process.GetProcessById(CInt(File.ReadAllText(Path.Combine(sRun, "web.pid")).Trim))
+        oOld.Kill()
+        oOld.WaitForExit()
+        Try
+            oSteps()
+        Finally
+            Dim oNew As Process = Process.Start("mono", String.Format("""{0}/WebServer/bin/Debug/net48/WebServer.exe"" ""{0}/WebServer/data"" ""{1}"" ""{0}/out""", StubsDir, WebState))
+            File.WriteAllText(Path.Combine(sRun, "web.pid"), oNew.Id)
+            For i As Integer = 1 To 50
+                If NetClient.SendJsonToUrl(False, "https://api.example/?request=versions", "", False) <> "" Then Exit For
+                Threading.Thread.Sleep(200)
+            Next
+        End Try
+    End Sub
+
+    Public Sub ClearReg(ByVal ParamArray sNames() As String)
+        Using key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\BririFen Software\Server Tool")
+            For Each sName As String In sNames
+                key.DeleteValue(sName, False)
+            Next
+        End Using
+    End Sub
+
     ' Runs mGlobal.Main on the UI thread; oSteps runs once the program's form has loaded, then the program's loop ends
     Public Sub StartProgram(ByVal oSteps As Action)
         Dim oError As Exception = Nothing

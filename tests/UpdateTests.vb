@@ -1,0 +1,91 @@
+' Jobs 12, 13 and 27: PP and database updates, and the Server Tool's own update
+<Collection("Program")>
+Public Class UpdateTests
+
+    <Fact>
+    Public Sub CheckForUpdatesInstallsTheLatestPP()
+        Dim sPP As String = NewPPFolder()
+        StartWithPP(sPP, Sub()
+                             Answer()
+                             CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing)
+                             Assert.Contains("BririFen was successfully updated to 4.12", Main1.txtLog.Text)
+                             Assert.Equal("4.12", Main1.lblAppVersion.Text)
+                             Assert.Equal(0, BririFen.AppVar.DB.RecordCount("LoggedOn"))
+                             Assert.Empty(Shown)
+                         End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CheckForUpdatesBacksUpAndUpdatesTheDatabaseOrFindsNone()
+        Dim sPP As String = NewPPFolder()
+        StartWithPP(sPP, Sub()
+                             SetLatestVersions("1.00", "4.10", "2.12")
+                             CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing)
+                             Assert.Contains("Database update completed", Main1.txtLog.Text)
+                             Assert.Equal("2.12", BririFen.AppVar.DB("DBVersion"))
+                             Assert.Single(Directory.GetFiles(sPP & "Backups", "*(2.10)*.bak.zip"))
+
+                             ' Nothing newer: the user may reinstall, or not
+                             SetLatestVersions("1.00", "4.10", "2.12")
+                             Answer(MsgBoxResult.No)
+                             CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing)
+                             Assert.Contains("No BririFen update available", Main1.txtLog.Text)
+                             Assert.Contains("No database update available", Main1.txtLog.Text)
+                             Assert.Contains(Shown, Function(s) s.Contains("Download and install PP anyway?"))
+                         End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateCheckWithTheServerDownIsLogged()
+        StartWithPP(NewPPFolder(), Sub()
+                                       WithWebServerDown(Sub() CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing))
+                                       Assert.Contains("could not be reached", Main1.txtLog.Text)
+                                       Assert.Equal("4.10", Main1.lblAppVersion.Text)
+                                   End Sub)
+    End Sub
+
+    ' Runs a copy of the program in its own folder until it quits or the time is up
+    Private Function RunCopy(ByVal sConfig As String, ByVal iSeconds As Integer) As String
+        Dim sDir As String = Path.Combine(Path.GetTempPath(), "st-" & Guid.NewGuid.ToString("N").Substring(0, 8)) & "/"
+        Directory.CreateDirectory(sDir)
+        For Each f In Directory.GetFiles(AppDir).Where(Function(x) x.EndsWith(".dll") Or x.EndsWith("ServerTool.exe"))
+            File.Copy(f, sDir & Path.GetFileName(f))
+        Next
+        File.WriteAllText(sDir & "config.ini", sConfig)
+        Using p As Process = Process.Start(New ProcessStartInfo("mono", "ServerTool.exe") With {.WorkingDirectory = sDir, .UseShellExecute = False})
+            If Not p.WaitForExit(iSeconds * 1000) Then p.Kill()
+        End Using
+        Return sDir
+    End Function
+
+    <Fact>
+    Public Sub ServerToolDownloadsANewerVersionAndQuitsOrRemovesItselfWhenRetired()
+        Dim sConfig As String = "[Global]" & vbLf & "PPPaths=" & NewPPFolder()
+        SetLatestVersions("9.99")
+        Dim sDir As String = RunCopy(sConfig, 60)
+        Assert.True(File.Exists(sDir & "stupdate.exe"))
+
+        SetLatestVersions("-1")
+        Dim dtStart As Date = Now
+        sDir = RunCopy(sConfig, 60)
+        Assert.True(Now < dtStart.AddSeconds(55))
+        Assert.False(File.Exists(sDir & "stupdate.exe"))
+    End Sub
+
+    <Fact>
+    Public Sub StandaloneServerToolDownloadsANewerVersionAndQuits()
+        SetLatestVersions("9.99")
+        Dim sDir As String = RunCopy("[Client]" & vbLf & "Code=", 90)
+        Assert.True(File.Exists(sDir & "stupdate.exe"))
+    End Sub
+
+    <Fact>
+    Public Sub ServerToolUpToDateSaysSo()
+        StartWithPP(NewPPFolder(), Sub()
+                                       CallPrivate(Main1, "RunSelfUpdate", False)
+                                       Assert.Contains("Running latest Server Tool", Main1.txtLog.Text)
+                                       Assert.True(Main1.tmrEvents.Enabled)
+                                   End Sub)
+    End Sub
+
+End Class
