@@ -4,7 +4,7 @@ Imports System.Threading
 ' folder as the program folder) and runs a test's steps once its first form is up.
 Public Module Host
 
-    Public ReadOnly AppDir As String = AppDomain.CurrentDomain.BaseDirectory
+    Public ReadOnly AppDir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
     Public ReadOnly StubsDir As String = Path.GetFullPath(Path.Combine(AppDir, "..", "..", "..", "..", "stubs"))
     Public ReadOnly Config As String = Path.Combine(AppDir, "config.ini")
 
