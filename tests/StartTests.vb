@@ -22,6 +22,7 @@ Public Class StartTests
         Assert.False(Settings.BackupDay("Sun"))
         Assert.True(Settings.BackupDay("Mon"))
         Assert.Equal("06:30", ToDateStr(Settings.UpdateCheckTime, "HH:mm"))
+        ClearReg("BackupRetention", "UpdateCheckTime")
     End Sub
 
     <Fact>
