@@ -84,7 +84,7 @@ Public Class cBririFen
         End If
         RefreshConnectedState(Me, bConnected, True)
         RaiseEvent OpenConnection_Completed(Me)
-        Return IIf(bConnected, "OK", "Could not connect to the PP database " & AppVar.SQL("Database") & " (" & AppVar.AppPath & "):" & vbCrLf & AppVar.DB.LastError)
+        Return IIf(bConnected, "OK", "Could not connect to the PP database " & AppVar.DB.ServerDatabaseName & " (" & AppVar.AppPath & "):" & vbCrLf & AppVar.DB.LastError)
     End Function
 
     ' The installed PP's version from its program file and, on request, the latest one from the API

@@ -23,20 +23,33 @@ Public Class DashboardTests
 
     <Fact>
     Public Sub DatabaseDownIsShownThenTheRetryConnects()
-        Dim sPP As String = NewPPFolder()
-        Dim sIni As String = sPP & "PP.ini"
-        File.WriteAllText(sIni, File.ReadAllText(sIni).Replace("Port=1433", "Port=1"))
+        StopStandIn("sql")
         Answer(MsgBoxResult.Ok)
+        Try
+            StartWithPP(NewPPFolder(), Sub()
+                                           Assert.Contains(Shown, Function(s) s.Contains("Could not connect to the PP database"))
+                                           Assert.Equal("?", Main1.lblDBVersion.Text)
+                                           Assert.True(Main1.tmrRetryConnect.Enabled)
+                                           Assert.False(Main1.tmrUpdateInfo.Enabled)
+                                           StartStandIn("sql")
+                                           CallPrivate(Main1, "tmrRetryConnect_Tick", Nothing, Nothing)
+                                           Assert.False(Main1.tmrRetryConnect.Enabled)
+                                           Assert.True(Main1.tmrUpdateInfo.Enabled)
+                                           Assert.Equal("2.10", Main1.lblDBVersion.Text)
+                                       End Sub)
+        Finally
+            If Not Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties.GetActiveTcpListeners.Any(Function(l) l.Port = 1433) Then StartStandIn("sql")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub APPFolderWithoutItsConfigIsReported()
+        Dim sPP As String = NewPPFolder()
+        File.Delete(sPP & "PP.ini")
+        Answer(MsgBoxResult.Ok, MsgBoxResult.Ok)
         StartWithPP(sPP, Sub()
-                             Assert.Contains(Shown, Function(s) s.Contains("Could not connect"))
-                             Assert.Equal("?", Main1.lblDBVersion.Text)
-                             Assert.True(Main1.tmrRetryConnect.Enabled)
-                             Assert.False(Main1.tmrUpdateInfo.Enabled)
-                             BririFen.AppVar.DB.ServerPort = "1433"
-                             CallPrivate(Main1, "tmrRetryConnect_Tick", Nothing, Nothing)
-                             Assert.False(Main1.tmrRetryConnect.Enabled)
-                             Assert.True(Main1.tmrUpdateInfo.Enabled)
-                             Assert.Equal("2.10", Main1.lblDBVersion.Text)
+                             Assert.Contains(Shown, Function(s) s.Contains("The PP config file does not exist"))
+                             Assert.Equal(" - " & sPP, Main1.lstPPInstances.Items(0))
                          End Sub)
     End Sub
 

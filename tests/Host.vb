@@ -31,7 +31,8 @@ Public Module Host
         File.WriteAllLines(Config, sLines)
     End Sub
 
-    Public ReadOnly WebState As String = Path.Combine(Environment.GetEnvironmentVariable("STUBS_RUN"), "web-state")
+    Public ReadOnly RunDir As String = Environment.GetEnvironmentVariable("STUBS_RUN")
+    Public ReadOnly WebState As String = Path.Combine(RunDir, "web-state")
 
     ' The latest versions the web stand-in answers (a test's own, in its state folder)
     Public Sub SetLatestVersions(ByVal sServerTool As String, Optional ByVal sPP As String = "4.12", Optional ByVal sDB As String = "2.12")
@@ -49,21 +50,37 @@ Public Module Host
         Return False
     End Function
 
-    ' Runs the steps with the web servers' stand-in stopped, then starts it again as start.sh does
+    ' Stops a stand-in that start.sh started ("sql" or "web")
+    Public Sub StopStandIn(ByVal sName As String)
+        Using p As Process = Process.GetProcessById(CInt(File.ReadAllText(Path.Combine(RunDir, sName & ".pid")).Trim))
+            p.Kill()
+            p.WaitForExit()
+        End Using
+    End Sub
+
+    ' Starts it again as start.sh does and waits until it answers
+    Public Sub StartStandIn(ByVal sName As String)
+        Dim sArgs As String = IIf(sName = "sql", """{0}/SqlServer/bin/Debug/net48/SqlServerStub.exe"" 1433 ""{1}/sql-data""",
+                                  """{0}/WebServer/bin/Debug/net48/WebServer.exe"" ""{0}/WebServer/data"" ""{1}/web-state"" ""{0}/out""")
+        Dim p As Process = Process.Start(New ProcessStartInfo("mono", String.Format(sArgs, StubsDir, RunDir)) With {.UseShellExecute = False})
+        File.WriteAllText(Path.Combine(RunDir, sName & ".pid"), p.Id)
+        For i As Integer = 1 To 50
+            Try
+                Using c As New Net.Sockets.TcpClient("127.0.0.1", IIf(sName = "sql", 1433, 443))
+                    Exit For
+                End Using
+            Catch ex As Exception
+                Threading.Thread.Sleep(200)
+            End Try
+        Next
+    End Sub
+
     Public Sub WithWebServerDown(ByVal oSteps As Action)
-        Dim sRun As String = Environment.GetEnvironmentVariable("STUBS_RUN")
-        Dim oOld As Process = Process.GetProcessById(CInt(File.ReadAllText(Path.Combine(sRun, "web.pid")).Trim))
-        oOld.Kill()
-        oOld.WaitForExit()
+        StopStandIn("web")
         Try
             oSteps()
         Finally
-            Dim oNew As Process = Process.Start("mono", String.Format("""{0}/WebServer/bin/Debug/net48/WebServer.exe"" ""{0}/WebServer/data"" ""{1}"" ""{0}/out""", StubsDir, WebState))
-            File.WriteAllText(Path.Combine(sRun, "web.pid"), oNew.Id)
-            For i As Integer = 1 To 50
-                If NetClient.SendJsonToUrl(False, "https://api.example/?request=versions", "", False) <> "" Then Exit For
-                Threading.Thread.Sleep(200)
-            Next
+            StartStandIn("web")
         End Try
     End Sub
 

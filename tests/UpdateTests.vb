@@ -44,6 +44,19 @@ Public Class UpdateTests
                                    End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AnAnswerThatIsNoJsonOrAMissingDownloadIsReported()
+        Dim sPP As String = NewPPFolder()
+        StartWithPP(sPP, Sub()
+                             File.WriteAllText(Path.Combine(WebState, "versions.json"), "{ not json")
+                             CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing)
+                             SetLatestVersions("1.00")
+                             Assert.Contains("Update: The server's answer is not valid", Main1.txtLog.Text)
+                             Assert.False(API.DownloadSetupFile("https://downloads.example/pp2/missing.zip", sPP, sPP & "ppsetup.exe", sPP & "missing.zip"))
+                             Assert.False(File.Exists(sPP & "ppsetup.exe"))
+                         End Sub)
+    End Sub
+
     ' Runs a copy of the program in its own folder until it quits or the time is up
     Private Function RunCopy(ByVal sConfig As String, ByVal iSeconds As Integer) As String
         Dim sDir As String = Path.Combine(Path.GetTempPath(), "st-" & Guid.NewGuid.ToString("N").Substring(0, 8)) & "/"
