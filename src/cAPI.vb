@@ -63,8 +63,6 @@ Public Class cAPI
         Dim sError As String = ""
         Dim oJson As JObject = Request("versions", Nothing, sError)
         If oJson Is Nothing Then Return sError
-        ' The database's version as it is now (an update may have run since it was connected)
-        If PP.AppVar.DB.ConnectedOk Then RefreshConnectedState(PP, True)
         With PP.AppVar
             .LatestAppVersion = ToDec(oJson("pp"), 0)
             bInstall = .LatestAppVersion > .AppVersion

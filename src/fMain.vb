@@ -444,6 +444,7 @@ Block_Exit:
                 ' Now attempt to run the database updates
                 UpdateCheckStatus("Executing SQL updates", Color.RoyalBlue)
                 PP.DB.ExecuteNonQuery(sSQL)
+                RefreshConnectedState(BririFen, True)
 
                 UpdateCheckStatus("Database update completed", Color.DimGray)
             Else

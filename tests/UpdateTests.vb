@@ -23,6 +23,7 @@ Public Class UpdateTests
                              CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing)
                              Assert.Contains("Database update completed", Main1.txtLog.Text)
                              Assert.Equal("2.12", BririFen.AppVar.DB("DBVersion"))
+                             Assert.Equal("2.12", Main1.lblDBVersion.Text)
                              Assert.Single(Directory.GetFiles(sPP & "Backups", "*(2.10)*.bak.zip"))
 
                              ' Nothing newer: the user may reinstall, or not
