@@ -152,7 +152,10 @@ Public Class cDatabase
             Return True
         Catch ex As Exception
             LastError = ErrorText(ex)
-            RaiseEvent Message("The database could not be restored from " & sFile & ":" & vbCrLf & LastError, True)
+            Try
+                RaiseEvent Message("The database could not be restored from " & sFile & ":" & vbCrLf & LastError, True)
+            Catch ' the handler raises the error again after showing it; the caller is told by False
+            End Try
             Return False
         Finally
             If sBakFile <> sFile AndAlso File.Exists(sBakFile) Then File.Delete(sBakFile)

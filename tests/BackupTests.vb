@@ -51,11 +51,12 @@ Public Class BackupTests
                              Assert.True(DB.RestoreDatabase(sPP & "plain.bak", DB.ServerDatabaseName))
                              Assert.Equal("Demo Smash Repairs", DB("ClientName"))
 
-                             ' A file that is no backup is refused, and the user is told
+                             ' A file that is no backup is refused, the user is told once, and the dashboard refreshes again
                              File.WriteAllText(sPP & "broken.bak", "this file is not a database backup")
-                             Answer(MsgBoxResult.Ok)
-                             Assert.ThrowsAny(Of Exception)(Function() DB.RestoreDatabase(sPP & "broken.bak", DB.ServerDatabaseName))
-                             Assert.Contains(Shown, Function(s) s.Contains("could not be restored"))
+                             Answer(sPP & "broken.bak", MsgBoxResult.Ok)
+                             CallPrivate(Main1, "lnkRestoreDatabase_LinkClicked", Nothing, Nothing)
+                             Assert.Single(Shown, Function(s) s.Contains("could not be restored"))
+                             Assert.True(Main1.tmrUpdateInfo.Enabled)
                          End Sub)
     End Sub
 
