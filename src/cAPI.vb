@@ -3,7 +3,7 @@ Imports System.IO.Compression
 Imports Newtonsoft.Json.Linq
 
 ' The vendor's web API (https://api.example/?request=...): Server Tool, PP and database versions, update SQL,
-' SMS replies, cloud sync and Track Plus pushes; plus the download of setup zips
+' SMS replies, cloud sync, Track Plus pushes and subscriptions; plus the download of setup zips
 Public Class cAPI
 
     Public Enum StatusTypes
@@ -125,7 +125,7 @@ Public Class cAPI
     End Function
 
     ' Asks the API (oData posted as "data=" JSON, else a GET); the answer when its result is 1, else Nothing and the reason in sError
-    Private Function Request(ByVal sRequest As String, ByVal oData As Object, ByRef sError As String) As JObject
+    Public Function Request(ByVal sRequest As String, ByVal oData As Object, ByRef sError As String) As JObject
         Dim sData As String = IIf(oData Is Nothing, "", "data=" & EncodeURL(Newtonsoft.Json.JsonConvert.SerializeObject(oData)))
         Dim sAnswer As String = NetClient.SendJsonToUrl(oData IsNot Nothing, APIUrl & sRequest, sData, False)
         Dim oJson As JObject = ToJson(sAnswer)

@@ -119,13 +119,8 @@ Public Class cBririFen
         If sCode = "" Then sCode = Client.Code
         If sKey = "" Then sKey = Client.SubscriptionKey
 
-        Dim kv As New Dictionary(Of String, String)
-        kv("client_code") = sCode
-        kv("subscription_key") = sKey
-        Dim oJson = ToJson(NetClient.SendJsonToUrl(True, "https://api.example/?request=subscription", "data=" & Newtonsoft.Json.JsonConvert.SerializeObject(kv), False))
-
-        If oJson Is Nothing Then Return "The subscription server could not be reached"
-        If ToInt(oJson("result")) <> 1 Then Return ToStr(oJson("msg"), "The subscription was refused")
+        Dim sError As String = ""
+        If API.Request("subscription", New With {.client_code = sCode, .subscription_key = sKey}, sError) Is Nothing Then Return sError
 
         If sCode <> Client.Code Then AppVar.DB("ClientCode") = sCode : Client.Code = sCode
         If sKey <> Client.SubscriptionKey Then AppVar.DB("SubscriptionKey") = sKey : Client.SubscriptionKey = sKey
