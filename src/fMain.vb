@@ -47,6 +47,7 @@ Public Class fMain
         ' Custom scaling equal to current DPI (as provided by Graphics) relative to the default DPI of 96 units per inch at 100% scaling.
         Dim oGraphics As Graphics = Me.CreateGraphics
         DPIScale = oGraphics.DpiX / 96
+        oGraphics.Dispose()
 
         ' Set menu button format on mouse/enter and click
         For Each oControl As Control In flowMenu.Controls
@@ -90,7 +91,7 @@ Block_Exit:
             ' get the service list from the selected server
             Dim objService As ServiceController
             objService = New ServiceController("PPS Service", "localhost")
-            bIsInstalled = (Not (objService) Is Nothing)
+            bIsInstalled = ServiceController.GetServices("localhost").Any(Function(s) s.ServiceName = objService.ServiceName)
             If bIsInstalled Then
                 bIsRunning = (objService.Status = ServiceControllerStatus.Running)
 
@@ -138,10 +139,10 @@ Block_Exit:
 
                 If Not StartStopService And sAction = "START" Then
                     objService.Start()
-                    objService.WaitForStatus(ServiceControllerStatus.Running)
+                    objService.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
                 ElseIf StartStopService And sAction = "STOP" Then
                     objService.Stop()
-                    objService.WaitForStatus(ServiceControllerStatus.Stopped)
+                    objService.WaitForStatus(ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
                 End If
                 lblWorking.Visible = False
                 ' Confirm that the service has been started and return the status
@@ -149,6 +150,7 @@ Block_Exit:
             End If
 
         Catch ex As Exception
+            lblWorking.Visible = False
             ShowException(ex)
         End Try
 
@@ -443,7 +445,12 @@ Block_Exit:
 
                 ' Now attempt to run the database updates
                 UpdateCheckStatus("Executing SQL updates", Color.RoyalBlue)
+                Err.Clear()
                 PP.DB.ExecuteNonQuery(sSQL)
+                If Err.Number <> 0 Then
+                    UpdateCheckStatus("Database update failed", Color.Red)
+                    GoTo PostUpdateEvents
+                End If
                 RefreshConnectedState(BririFen, True)
 
                 UpdateCheckStatus("Database update completed", Color.DimGray)
@@ -526,6 +533,7 @@ PostUpdateEvents_DBDown:
                             ' Return true for a succesful backup
                             UpdateBackupStatus("Database backup successful", Color.Black)
                             If bManual Then
+                                RunBackup = True
                                 ' Show messagebox for manual custom-port database backups with
                                 If MsgBox("Database backup successful! Would you like to open the folder?", vbInformation + vbYesNo, "Database backup successful") = MsgBoxResult.Yes Then
                                     Shell("explorer.exe " & GetPathOnly(sBackupPath), vbNormalFocus)
@@ -570,6 +578,7 @@ PostUpdateEvents_DBDown:
                                 File.Delete(sZipFile)
                                 GoTo PostUploadEvents_DBDown
                             Else
+                                RunBackup = True
 
                                 ' Remove excess backups based on the setting (which defaults to 15)
                                 Dim oFiles = GetFileInfoList(PP.BackupPath, "*.bak.zip", FileOrderOptions.Creation, True)
@@ -599,17 +608,17 @@ PostUpdateEvents_DBDown:
                 RunBackup = False
             End Try
 
-            ' After the backup completes, write the new backup datetime to the registry
-            If bManual Then
+            ' After a successful backup, write the new backup datetime to the registry
+            If Not RunBackup Then
+                ' Nothing to record: the backup failed or the save dialog was cancelled
+            ElseIf bManual Then
                 WriteReg("LastBackupPath", GetPathOnly(sBackupPath))
-                RunBackup = True
             ElseIf bUploadToServer Then
                 ' Do nothing here - handled in the code above
             Else
                 PP.LastBackupDateTime = Now()
                 WriteReg("LastBackupDateTime", ToDateStr(PP.LastBackupDateTime))
                 RefreshInfo()
-                RunBackup = True
             End If
 
         End If

@@ -28,6 +28,7 @@ Public Class fMain2
 
         Dim graph As Graphics = Me.CreateGraphics
         DPIScale = graph.DpiX / 96
+        graph.Dispose()
 
         SetTimerIntervals()
         SetStandaloneVariables()
@@ -228,6 +229,7 @@ lineError:
         Dim bOutOfDate As Boolean
 
         sErrorMessage = API.CheckForSelfUpdates(bOutOfDate)
+        ST.LastUpdateCheckDateTime = Now
 
         If sErrorMessage <> "" Then
             LogStatus(sErrorMessage, "", Color.Red)
@@ -240,15 +242,14 @@ lineError:
                     MsgBox("Failed to download the latest ServerTool setup file. Please contact BririFen Software about this issue.", MsgBoxStyle.Exclamation)
                 End If
             End If
-            WriteReg("LastUpdateCheckDateTime", ToDateStr(ST.LastUpdateCheckDateTime, "ddd d MMM, h:mm tt", ""), "Software\BririFen Software\Server Tool", RegistryRootTypes.HKLM)
+            WriteReg("LastUpdateCheckDateTime", ToDateStr(ST.LastUpdateCheckDateTime), "Software\BririFen Software\Server Tool", RegistryRootTypes.HKLM)
         End If
 
-        ST.LastUpdateCheckDateTime = Now
         tmrEvents.Enabled = True
     End Sub
 
     Public Sub UpdateLogStatus(ByVal sText As String, ByVal cColour As System.Drawing.Color, ByVal oReferrer As cAPI.StatusReferrers)
-        LogStatus(sText, oReferrer, cColour)
+        LogStatus(sText, oReferrer.ToString, cColour)
         Application.DoEvents()
     End Sub
 

@@ -90,13 +90,17 @@ Public Class fSettings
 	End Sub
 
 	Private Sub lstProbeInterval_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstProbeInterval.SelectedIndexChanged
-		Settings.ProbeInterval = ToInt(lstProbeInterval.Text)
-		IniFile.WriteValue("Server Tool", "ProbeInterval", Settings.ProbeInterval)
+		If FormLoaded = True Then
+			Settings.ProbeInterval = ToInt(lstProbeInterval.Text)
+			IniFile.WriteValue("Server Tool", "ProbeInterval", Settings.ProbeInterval)
+		End If
 	End Sub
 
 	Private Sub lstTrackPeriod_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstTrackPeriod.SelectedIndexChanged
-		Settings.PushToTrackPlusInterval = ToInt(lstTrackPeriod.Text)
-		IniFile.WriteValue("Server Tool", "PushTrackerDataInterval", Settings.PushToTrackPlusInterval)
+		If FormLoaded = True Then
+			Settings.PushToTrackPlusInterval = ToInt(lstTrackPeriod.Text)
+			IniFile.WriteValue("Server Tool", "PushTrackerDataInterval", Settings.PushToTrackPlusInterval)
+		End If
 	End Sub
 
 End Class

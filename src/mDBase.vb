@@ -18,13 +18,16 @@ Module mDBase
 
             oConnection.ConnectionString = "Provider=vfpoledb;Data Source='" & sFile & "';Collating Sequence=machine;Extended Properties=dBase IV;"
             oConnection.Open()
+            Try
 
-            oDataAdapter.SelectCommand = New OleDbCommand(String.Format("SELECT * FROM {0}", sFileNameOnly), oConnection)
+                oDataAdapter.SelectCommand = New OleDbCommand(String.Format("SELECT * FROM {0}", sFileNameOnly), oConnection)
 
-            oDatatable = New DataTable
-            oDataAdapter.Fill(oDatatable)
+                oDatatable = New DataTable
+                oDataAdapter.Fill(oDatatable)
 
-            oConnection.Close()
+            Finally
+                oConnection.Close()
+            End Try
 
         Next
 

@@ -269,7 +269,7 @@ ErrorHandler:
             Return Convert.ToBase64String(ms.ToArray())
         Catch ex As System.Exception
             Err.Clear()
-            Return ex.Message
+            Return ""
         End Try
     End Function
 

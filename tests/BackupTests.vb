@@ -14,6 +14,10 @@ Public Class BackupTests
                              CallPrivate(Main1, "RefreshInfo", True)
                              Assert.Equal("1", Main1.lnkNumBackups.Text)
                              Assert.StartsWith("Today", Main1.lnkLastBackup.Text)
+                             ' Cancelling the save dialog is no backup, and the folder last used is kept
+                             Answer()
+                             Assert.False(CallPrivate(Main1, "RunBackup", BririFen.AppVar, True, False))
+                             Assert.Equal(sPP & "Backups/", ReadReg("LastBackupPath", ""))
                          End Sub)
     End Sub
 

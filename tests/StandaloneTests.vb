@@ -26,6 +26,8 @@ Public Class StandaloneTests
         Dim ini As New cIniFile With {.IniFilePath = Config}
         Assert.Equal("ACME01", ini.GetValue("Client", "Code", ""))
         Assert.NotEqual("acme2024", ini.GetValue("Client", "Token", "acme2024"))
+        ' A key too short to encrypt with gives no token, not the error's text
+        Assert.Equal("", Encrypt("acme2024", "short"))
         StartProgram(Sub()
                          Assert.Equal("Acme Smash Repairs", Main2.lblClient.Text)
                          Assert.False(Main2.Visible)
