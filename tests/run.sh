@@ -13,4 +13,6 @@ trap 'bash "$ROOT/stubs/stop.sh"' EXIT
 export MONO_IOMAP=all MONO_EVENTLOG_TYPE="local:$STUBS_RUN/eventlog" EXPLORER_LOG="$STUBS_RUN/explorer.log"
 export PATH="$ROOT/stubs/Explorer/bin/Debug/net48:$PATH"
 cd "$ROOT/tests/bin/Debug/net48"
-xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe ServerTool.Tests.dll -parallel none
+xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe ServerTool.Tests.dll -parallel none -xml "$STUBS_RUN/results.xml"
+# The program's own End stops the runner with exit code 0; only a finished run writes its results
+[ -f "$STUBS_RUN/results.xml" ] || { echo "The test run stopped before its end"; exit 1; }
