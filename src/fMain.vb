@@ -770,7 +770,7 @@ PostUploadEvents_DBDown:
         End If
     End Sub
 
-    Private Sub lblUpdateLicense_Click(sender As Object, e As EventArgs) Handles lblUpdateSubscription.Click
+    Private Sub lblUpdateSubscription_Click(sender As Object, e As EventArgs) Handles lblUpdateSubscription.Click
 
         Dim sCode As String = Trim(InputBox("Enter the client code here:", "Client Code", BririFen.Client.Code)).ToUpper
         Dim sKey As String = Trim(InputBox("Paste in the subscription key here:", "Subscription Key"))

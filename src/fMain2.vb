@@ -77,7 +77,7 @@ lineError:
         End If
     End Sub
 
-    Private Sub lblImportNow_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblDownloadImages.LinkClicked
+    Private Sub lblDownloadImages_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblDownloadImages.LinkClicked
         tmrDownloadImages.Stop()
         ImagePlus.DownloadImages(Nothing)
         RefreshInfo()

@@ -5,7 +5,7 @@ Public Class fSettings2
 
     Private IsLoading As Boolean
 
-    Private Sub fSettings_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub fSettings2_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' The combo selections below raise their SelectedIndexChanged handlers; this flag keeps
         ' ResetAppPaths from wiping the stored paths while loading.
         IsLoading = True
@@ -38,7 +38,7 @@ Public Class fSettings2
     ''' Any software other than none or Quotimation needs both paths; if either is blank the close
     ''' is cancelled and each missing path gets its own line in the message.
     ''' </summary>
-    Private Sub fSettings_Close(sender As Object, e As CancelEventArgs) Handles Me.Closing
+    Private Sub fSettings2_Close(sender As Object, e As CancelEventArgs) Handles Me.Closing
         'here in case we need to check things before closing
         If lstQuotingSoftware.SelectedItem <> "" AndAlso lstQuotingSoftware.Text <> "Quotimation" Then
             If txtSyncPath.Text = "" Or txtImagePath.Text = "" Then

@@ -6,13 +6,13 @@ Public Class SettingsTests
     Public Sub UpdateSubscriptionShowsTheRefusalAndKeepsTheStoredCode()
         StartWithPP(NewPPFolder(), Sub()
                                        Answer("demo02", "NEW-KEY", MsgBoxResult.Ok)
-                                       CallPrivate(Main1, "lblUpdateLicense_Click", Nothing, Nothing)
+                                       CallPrivate(Main1, "lblUpdateSubscription_Click", Nothing, Nothing)
                                        Assert.Contains("refused", Shown.Last)
                                        Assert.Equal("DEMO01", BririFen.AppVar.DB("ClientCode"))
                                        Assert.Equal("DEMO-KEY-0001", BririFen.Client.SubscriptionKey)
                                        ' Both fields empty: nothing is asked of the server
                                        Answer("", "")
-                                       CallPrivate(Main1, "lblUpdateLicense_Click", Nothing, Nothing)
+                                       CallPrivate(Main1, "lblUpdateSubscription_Click", Nothing, Nothing)
                                        Assert.Equal(2, Shown.Count)
                                    End Sub)
     End Sub

@@ -78,7 +78,7 @@ Public Class StandaloneTests
                             Settings.QuotingSoftwareImagePath = sQSImages & "/"
                             ' An image that can't be saved is left for the next check
                             Directory.CreateDirectory(ST.ImagePlusPath & "ACME01\rear-door.jpg")
-                            CallPrivate(Main2, "lblImportNow_LinkClicked", Nothing, Nothing)
+                            CallPrivate(Main2, "lblDownloadImages_LinkClicked", Nothing, Nothing)
                             Assert.Equal("2", Main2.lnkLocalImages.Text)
                             Assert.NotEqual("Never", Main2.lblImagePlusCheck.Text)
                             Assert.Contains("Failed to download image rear-door.jpg", Main2.txtLog.Text)
