@@ -34,9 +34,9 @@ Public Class fMain2
         SetStandaloneVariables()
         tmrEvents.Enabled = True
 
-        SupportedQS.Add("AutoQuote")
-        SupportedQS.Add("FlexiQuote")
-        SupportedQS.Add("Quotimation")
+        SupportedQS.Add(QS.AutoQuote)
+        SupportedQS.Add(QS.FlexiQuote)
+        SupportedQS.Add(QS.Quotimation)
 
         LoggedIn = Login(mGlobalShared.Client.Code, mGlobalShared.Client.Password)
 

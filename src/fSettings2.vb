@@ -40,7 +40,7 @@ Public Class fSettings2
     ''' </summary>
     Private Sub fSettings2_Close(sender As Object, e As CancelEventArgs) Handles Me.Closing
         'here in case we need to check things before closing
-        If lstQuotingSoftware.SelectedItem <> "" AndAlso lstQuotingSoftware.Text <> "Quotimation" Then
+        If lstQuotingSoftware.SelectedItem <> "" AndAlso lstQuotingSoftware.Text <> QS.Quotimation Then
             If txtSyncPath.Text = "" Or txtImagePath.Text = "" Then
                 Dim msg As String = ""
                 If txtSyncPath.Text = "" Then
@@ -104,11 +104,11 @@ Public Class fSettings2
         ' AutoQuote takes its image path from the sync folder, so its image panel is locked;
         ' FlexiQuote's sync path is a pipe-separated connection text, so it gets no folder browse.
         Select Case lstQuotingSoftware.Text
-            Case "AutoQuote"
+            Case QS.AutoQuote
                 toggleSyncButtons(True)
                 toggleImageButtons(False)
                 pnlImagePath.Enabled = False
-            Case "FlexiQuote"
+            Case QS.FlexiQuote
                 txtSyncPath.Text = "SQLNCLI|localhost|1433|PANELSQL|PnlSql|sa|YOUR_PASSWORD"
                 toggleSyncButtons(False)
                 toggleImageButtons(True)
@@ -134,7 +134,7 @@ Public Class fSettings2
     End Sub
     Private Sub btnSyncPath_Click(sender As Object, e As EventArgs) Handles btnSyncPath.Click
         Select Case lstQuotingSoftware.Text
-            Case "AutoQuote"
+            Case QS.AutoQuote
                 Dim f As New OpenFileDialog
                 If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                     txtSyncPath.Text = GetPathOnly(f.FileName)
