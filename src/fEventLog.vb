@@ -33,8 +33,7 @@ Public Class fEventLog
 				If indexStart < 1 Then 
 					indexStart = 1
 				End If
-				Dim count As Integer = MyEventLog.Entries.Count
-				For index As Integer = indexStart To count
+				For index As Integer = indexStart To nEntries
 					AddEntryToLog(MyEventLog.Entries(index - 1))
 				Next
 			End If

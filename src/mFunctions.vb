@@ -37,9 +37,7 @@ Module mFunctions
     End Sub
 
     Public Sub Sleep(ByVal iSeconds As Integer)
-        Dim sw As Stopwatch = Stopwatch.StartNew()
         Threading.Thread.Sleep(iSeconds * 1000)
-        sw.Stop()
     End Sub
 
     Public Function EncodeURL(ByVal url As String) As String
@@ -191,7 +189,7 @@ ErrorHandler:
         If Not Directory.Exists(sPath) Then
             Return New String(-1) {}
         Else
-            Return (Directory.GetFiles(Path:=sPath, SearchPattern:=sFileExtension, SearchOption:=CInt(IIf(bRecursive, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly))))
+            Return Directory.GetFiles(Path:=sPath, SearchPattern:=sFileExtension, SearchOption:=If(bRecursive, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly))
         End If
     End Function
 
