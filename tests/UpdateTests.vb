@@ -40,28 +40,31 @@ Public Class UpdateTests
     Public Sub ADatabaseUpdateWithNoBackupOrWithFailingSQLIsReportedAsFailed()
         Dim sPP As String = NewPPFolder()
         Dim sSQLFolder As String = Path.Combine(WebState, "sql")
-        StartWithPP(sPP, Sub()
-                             SetLatestVersions("1.00", "4.10", "2.12")
-                             ' The backup folder can't be made, so the SQL is not run
-                             If Directory.Exists(sPP & "Backups") Then Directory.Delete(sPP & "Backups", True)
-                             File.WriteAllText(sPP & "Backups", "a file where the backup folder should be")
-                             Answer(MsgBoxResult.Ok)
-                             CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing)
-                             Assert.Contains("Database update failed", Main1.txtLog.Text)
-                             Assert.Equal("2.10", BririFen.AppVar.DB("DBVersion"))
+        Try
+            StartWithPP(sPP, Sub()
+                                 SetLatestVersions("1.00", "4.10", "2.12")
+                                 ' The backup folder can't be made, so the SQL is not run
+                                 If Directory.Exists(sPP & "Backups") Then Directory.Delete(sPP & "Backups", True)
+                                 File.WriteAllText(sPP & "Backups", "a file where the backup folder should be")
+                                 Answer(MsgBoxResult.Ok)
+                                 CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing)
+                                 Assert.Contains("Database update failed", Main1.txtLog.Text)
+                                 Assert.Equal("2.10", BririFen.AppVar.DB("DBVersion"))
 
-                             ' SQL that fails is not reported as done
-                             File.Delete(sPP & "Backups")
-                             Directory.CreateDirectory(sSQLFolder)
-                             File.WriteAllText(Path.Combine(sSQLFolder, "2.11.sql"), "UPDATE NoSuchTable SET Value = '2.11';")
-                             Main1.txtLog.Clear()
-                             Answer(MsgBoxResult.Ok)
-                             CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing)
-                             Assert.Contains(Shown, Function(s) s.Contains("NoSuchTable"))
-                             Assert.Contains("Database update failed", Main1.txtLog.Text)
-                             Assert.DoesNotContain("Database update completed", Main1.txtLog.Text)
-                         End Sub)
-        Directory.Delete(sSQLFolder, True)
+                                 ' SQL that fails is not reported as done
+                                 File.Delete(sPP & "Backups")
+                                 Directory.CreateDirectory(sSQLFolder)
+                                 File.WriteAllText(Path.Combine(sSQLFolder, "2.11.sql"), "UPDATE NoSuchTable SET Value = '2.11';")
+                                 Main1.txtLog.Clear()
+                                 Answer(MsgBoxResult.Ok)
+                                 CallPrivate(Main1, "lnkCheckUpdates_LinkClicked", Nothing, Nothing)
+                                 Assert.Contains(Shown, Function(s) s.Contains("NoSuchTable"))
+                                 Assert.Contains("Database update failed", Main1.txtLog.Text)
+                                 Assert.DoesNotContain("Database update completed", Main1.txtLog.Text)
+                             End Sub)
+        Finally
+            If Directory.Exists(sSQLFolder) Then Directory.Delete(sSQLFolder, True)
+        End Try
     End Sub
 
     <Fact>
