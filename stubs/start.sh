@@ -7,6 +7,8 @@ DIR="$(cd "$(dirname "$0")" && pwd)"
 RUN="${STUBS_RUN:-$DIR/run}"
 mkdir -p "$RUN"
 bash "$DIR/setup-hosts.sh"
+# Stand-ins left running by another checkout or run hold the ports, with another CA's certificate
+pkill -f 'SqlServerStub.exe|WebServer.exe' && while (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null || (exec 3<>/dev/tcp/127.0.0.1/443) 2>/dev/null; do sleep 0.2; done
 mono "$DIR/SqlServer/bin/Debug/net48/SqlServerStub.exe" 1433 "$RUN/sql-data" > "$RUN/sql.log" 2>&1 &
 echo $! > "$RUN/sql.pid"
 mono "$DIR/WebServer/bin/Debug/net48/WebServer.exe" "$DIR/WebServer/data" "$RUN/web-state" "$DIR/out" > "$RUN/web.log" 2>&1 &
